@@ -59,7 +59,7 @@ Public Class load_set_form
                 Double.TryParse(set_ver, trs)
                 If trs > a_version Then
                     MessageBox.Show(My.Resources.messages.error_old_version & trs.ToString.Replace(",", "."))
-                    main_form.Close()
+                    DialogResult = DialogResult.Abort
                 End If
             End If
         Catch ex As Exception
@@ -94,7 +94,7 @@ Public Class load_set_form
         If cnt_timer > 600 Then
             Timer1.Enabled = False
             MessageBox.Show("{Connection timeout} " & My.Resources.messages.error_inet_connection)
-            main_form.Close()
+            DialogResult = DialogResult.Abort
         End If
 
     End Sub
@@ -106,7 +106,7 @@ Public Class load_set_form
 
     Private Sub skip_login_button_Click(sender As System.Object, e As System.EventArgs) Handles skip_login_button.Click
         Me.Close()
-        main_form.Close()
+        DialogResult = DialogResult.Abort
     End Sub
 
     Private Sub panel_main_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles panel_main.Paint

@@ -147,9 +147,12 @@ Public Class main_form
             languageBtn.Image = My.Resources.ru
         End If
         ' login form
-
-
-        load_set_form.ShowDialog()
+        ' main_form is disabled under the dialog, and Mono drops its Close there, so the login ends
+        ' with Abort where it closes the program (an old version, the skip button, the timeout).
+        If load_set_form.ShowDialog() = DialogResult.Abort Then
+            Me.Close()
+            Exit Sub
+        End If
 
         ' load additional (cracked) brokers
         Dim lb As New RichTextBox    ' load from file
@@ -262,13 +265,13 @@ Public Class main_form
         ' each call toggles the panel and records its visibility.
         If Not panel_signals.Visible Or flag Then
             panel_signals.Visible = True
-            SignalsForm.Show(panel_signals)
+            find_signal_form.Show(panel_signals)
             My.Settings.signal_panel_visibility = True
         Else
             If panel_signals.Visible = True Then
                 panel_signals.Visible = False
                 My.Settings.signal_panel_visibility = False
-                SignalsForm.Close()
+                find_signal_form.Close()
             End If
         End If
     End Sub
