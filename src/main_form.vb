@@ -201,6 +201,8 @@ Public Class main_form
                 My.Settings.page_urls.Add(item.Browser.Address)
             End If
         Next
+        ' Mono saves a collection that was changed in place only once it is set again.
+        My.Settings.page_urls = My.Settings.page_urls
 
         My.Settings.hm_panel_visible = Not (second_cont.Panel2Collapsed)
 

@@ -85,8 +85,9 @@ Public Class PageTests
                 Assert.True(Asked("http://signalhub.example/r/?vr=fsignal&tp=3"))
                 signals.tab_pages.SelectTab("find_signal")
                 signals.symbol_combo.SelectedIndex = 3
+                signals.combo_algoritm.SelectedIndex = 2
                 signals.findsignal_btn.PerformClick()
-                Assert.True(Asked("http://signalhub.example/r/?vr=fsignal&symb=USDJPY&alg=RSI&last=5"))
+                Assert.True(Asked("http://signalhub.example/r/?vr=fsignal&symb=USDJPY&alg=Stochastic&last=5"))
                 Assert.False(signals.tab_pages.Enabled)
 
                 form.ToolStripButton4.PerformClick()

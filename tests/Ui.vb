@@ -13,6 +13,13 @@ Friend Module Ui
     Public ReadOnly hub_urls As New List(Of String)   ' what the stand-in was asked for
     Public boxes As New List(Of String)               ' the texts of the message boxes shown
     Private hub As Process
+
+    ' Each test run is a new user, whose settings Mono keeps under XDG_DATA_HOME.
+    Sub New()
+        Dim user_data As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(user_data)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", user_data)
+    End Sub
     Private timers As List(Of System.Windows.Forms.Timer)
 
     ''' <summary>Runs body on a thread of its own, closing each message box that it opens.</summary>
@@ -39,11 +46,16 @@ Friend Module Ui
         failure?.Throw()
     End Sub
 
-    ''' <summary>Starts the program: main_form, with its login against the stand-in.</summary>
+    ''' <summary>
+    ''' Starts the program: main_form, with its login against the stand-in, on new settings or, with
+    ''' saved, on the settings that the last start saved.
+    ''' </summary>
     Public Function Start(Optional account As String = good_account, Optional saved As Boolean = False) As main_form
         StartHub()
         If account Is Nothing Then File.Delete(account_file) Else File.WriteAllText(account_file, account)
-        If Not saved Then
+        If saved Then
+            zennezo.My.MySettings.Default.Reload()
+        Else
             With zennezo.My.MySettings.Default
                 .language = ""
                 .page_urls.Clear()

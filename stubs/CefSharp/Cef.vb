@@ -251,7 +251,7 @@ Namespace CefSharp.WinForms
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            TextRenderer.DrawText(e.Graphics, page_title & vbCrLf & Address, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak)
+            TextRenderer.DrawText(e.Graphics, page_title & vbCrLf & Address, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak Or TextFormatFlags.NoPrefix)
         End Sub
 
         Private Class Request
