@@ -23,8 +23,8 @@ Public Class find_signal_form
 
     Private Sub findsignal_btn_Click_1(sender As Object, e As EventArgs) Handles findsignal_btn.Click
         Dim url_str As String = main_form.sets.url_fsignal
-        ' alg_type holds the last algorithm choice, in either combo, and is empty until one is made.
-        Dim par_str As String = "?symb=" & symbol_combo.Text.Trim & "&alg=" & alg_type.ToString & "&last=" & show_last_cnt.ToString
+        ' The algorithm is this tab's own choice, and is empty until one is made.
+        Dim par_str As String = "?symb=" & symbol_combo.Text.Trim & "&alg=" & combo_algoritm.Text & "&last=" & show_last_cnt.ToString
 
         ' If the base URL already has a query, the leading "?" becomes "&", so a base of
         ' "page?a=1" yields "page?a=1&symb=X&alg=...&last=5".
@@ -108,8 +108,8 @@ Public Class find_signal_form
 
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles combo_algF.SelectedIndexChanged, combo_algoritm.SelectedIndexChanged
-        alg_type = sender.Text
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles combo_algF.SelectedIndexChanged
+        alg_type = combo_algF.Text
 
     End Sub
 

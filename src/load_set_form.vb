@@ -41,15 +41,16 @@ Public Class load_set_form
                 
             End If
             If sarr.Length >= 7 Then
+                ' An empty name, or one already added, is skipped.
                 For Each br As String In Split(sarr(6), ",")
-                    main_form.sets.broker.Add(br, main_form.sets.url_broker & "?vr=" & br)
+                    If br.Length > 0 And Not main_form.sets.broker.ContainsKey(br) Then main_form.sets.broker.Add(br, main_form.sets.url_broker & "?vr=" & br)
                 Next
 
             End If
             If sarr.Length >= 6 Then
                 'check version
                 Dim a_version As Double = My.Application.Info.Version.Major + My.Application.Info.Version.Minor / 100
-                Dim dec_div As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator
+                Dim dec_div As String = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                 ' The dot is swapped for the current culture's separator so TryParse reads it
                 ' under that culture.
                 Dim set_ver As String = sarr(5).Replace(".", dec_div)

@@ -192,6 +192,9 @@ Public Class main_form
     End Sub
 
     Private Sub main_form_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' A Load that closed the program before it restored the saved tabs and panels leaves them
+        ' as they were saved.
+        If IsNothing(webpage(0)) Then Exit Sub
 
         ' Only tabs tracked in web_pages are saved, in dictionary order. On the next start they
         ' are reopened under keys "0", "1", … and not under their old keys such as "home".

@@ -79,9 +79,9 @@ Public Class webform2
     End Sub
     Delegate Sub SetTitle_dalegate(title As String)
     Public Sub SetTitle(title As String)
-        ' Parent must already be set. Only a TabPage parent gets a caption, cut to 15 characters
-        ' plus "...", so a 20-character title shows as 18 characters.
-        If Me.Parent.GetType.ToString = "System.Windows.Forms.TabPage" Then
+        ' Only a TabPage parent gets a caption, cut to 15 characters plus "...", so a 20-character
+        ' title shows as 18 characters. A top-level form has no parent and gets none.
+        If Me.Parent IsNot Nothing AndAlso Me.Parent.GetType.ToString = "System.Windows.Forms.TabPage" Then
             If title.Length > 15 Then
                 Me.Parent.Text = Strings.Left(title, 15) & "..."
             Else

@@ -37,6 +37,10 @@ Public Class PageTests
                 form.Button1.PerformClick()
                 Assert.Equal({"broker_page", "home", "vfxcharts"}, names())
                 Assert.False(form.web_pages.ContainsKey("trends"))
+
+                ' A browser form of its own has no tab to take its page title.
+                Dim window As New webform2("http://signalhub.example/window")
+                window.SetTitle("/window")
             End Sub)
     End Sub
 
@@ -74,6 +78,8 @@ Public Class PageTests
                 form.ToolStripButton4.PerformClick()
                 Assert.True(form.panel_signals.Visible)
                 Dim signals As find_signal_form = form.panel_signals.Controls.OfType(Of find_signal_form).Single()
+                ' Each search takes the algorithm of its own tab.
+                signals.combo_algoritm.SelectedIndex = 2
                 signals.tab_pages.SelectTab("find_users")
                 signals.combo_algF.SelectedIndex = 1
                 signals.combo_hmindex_from.SelectedIndex = 0
@@ -85,7 +91,6 @@ Public Class PageTests
                 Assert.True(Asked("http://signalhub.example/r/?vr=fsignal&tp=3"))
                 signals.tab_pages.SelectTab("find_signal")
                 signals.symbol_combo.SelectedIndex = 3
-                signals.combo_algoritm.SelectedIndex = 2
                 signals.findsignal_btn.PerformClick()
                 Assert.True(Asked("http://signalhub.example/r/?vr=fsignal&symb=USDJPY&alg=Stochastic&last=5"))
                 Assert.False(signals.tab_pages.Enabled)
