@@ -179,21 +179,21 @@ Public Class webform2
 
         ' InStr gives an Integer, which And combines bitwise with the Boolean (True is -1). The
         ' result is nonzero only when the text is found and the navigation is explicit.
-        If InStr(request.Url.ToString, "googleads") And request.TransitionType = TransitionType.Explicit Then
+        If InStr(request.Url, "googleads") And request.TransitionType = TransitionType.Explicit Then
             ' Only http and https addresses are passed to the shell. Others are cancelled without
             ' opening anything.
             If IsWebUrl(request.Url) Then Diagnostics.Process.Start(request.Url)
             Return True
         End If
-        If isContain(request.Url.ToString, "vfxaction") = True And _
-            isContain(request.Url.ToString, "newwnd") = True And _
+        If isContain(request.Url, "vfxaction") = True And _
+            isContain(request.Url, "newwnd") = True And _
             request.TransitionType = TransitionType.Explicit _
             Then
             If IsWebUrl(request.Url) Then Diagnostics.Process.Start(request.Url)
             Return True
         End If
-        If isContain(request.Url.ToString, "vfxaction") = True And _
-            isContain(request.Url.ToString, "oneclick") = True And _
+        If isContain(request.Url, "vfxaction") = True And _
+            isContain(request.Url, "oneclick") = True And _
             request.TransitionType = TransitionType.Explicit _
             Then
             ' Every "vfxaction" in the address is replaced, not only the first.
@@ -213,7 +213,7 @@ Public Class webform2
             Dim cstt As Integer
             Dim surl As String = request.Url
 
-            cstt = InStr(request.Url.ToString, "?cstt=")
+            cstt = InStr(request.Url, "?cstt=")
             Try
                 If cstt > 0 Then
                     ' InStr is 1-based and points at the "?", and the marker "?cstt=" is six
@@ -225,16 +225,13 @@ Public Class webform2
                     ' message to the user.
                     Dim encode() As Byte = Convert.FromBase64String(tempr)
                     decr = System.Text.Encoding.UTF8.GetString(encode)
-                    Dim darr As String() = Split(decr, "|")
 
-                    ' Fields are separated by "|". set_setts reads five of them: the first must
-                    ' convert with CInt, and the next four are used as two key/value pairs. A
-                    ' short or non-numeric array throws there and is logged under "getset".
+                    ' Fields are separated by "|". load_set_form reads them from arr and hands them
+                    ' to its own set_setts.
                     arr = Split(decr, "|")
-                    tempr = ""
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
         End If
