@@ -57,11 +57,10 @@ Public Class find_signal_form
         ' Requires symbol_combo to have at least one item.
         symbol_combo.SelectedIndex = 0
 
-        Dim _arr = Split(My.Resources.messages.items_alghoritm, Chr(13) & Chr(10))
         Dim str As String
         ' Each CRLF-separated line becomes one item in both algorithm combos; a trailing CRLF adds
         ' an empty item.
-        For Each str In Split(My.Resources.messages.items_alghoritm, Chr(13) & Chr(10))
+        For Each str In Split(My.Resources.messages.items_alghoritm, vbCrLf)
             combo_algoritm.Items.Add(str)
             combo_algF.Items.Add(str)
         Next
@@ -70,7 +69,7 @@ Public Class find_signal_form
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim url_str As String = main_form.sets.url_fsignal
 
-        Dim par_str As String = "?tp=1&ind=" & combo_hmindex_from.Text & "&alg=" & alg_type.ToString
+        Dim par_str As String = "?tp=1&ind=" & combo_hmindex_from.Text & "&alg=" & alg_type
         par_str = par_str & "&pw=" & combo_percent_from.Text
 
 
