@@ -437,7 +437,6 @@ Public Class main_form
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles BlogBtn.Click       ' blog 
-        Dim tag As String = TimeString
         Open_New_Tab(sets.url_blog, "blog")
     End Sub
 
